@@ -266,7 +266,7 @@ Public Class Form1
 
                 ' Total packet length, little-endian, counting the header and the 0x5A trailer.
                 ' For example, bytes 14 00 at offsets 2 and 3 give 20.
-                Dim Data_length As UInt16 = file_data(packet_idx + LOG_DATA_FORMAT.Len) Or (file_data(packet_idx + LOG_DATA_FORMAT.Len + 1) << 8)
+                Dim Data_length As UInt16 = file_data(packet_idx + LOG_DATA_FORMAT.Len) Or (CUShort(file_data(packet_idx + LOG_DATA_FORMAT.Len + 1)) << 8)
 
                 ' Length must be under Log_Data_Len_Max and the last byte must fall inside the
                 ' file, or this start byte is dropped.
@@ -281,7 +281,7 @@ Public Class Form1
                         Array.Copy(file_data, packet_idx, dataPacket, 0, Data_length)
                         ' A packet passes only when all of its bytes, including the check byte and
                         ' the trailer, sum to 0xFF modulo 256.
-                        If GetSumCheckMod(dataPacket, CType(Data_length, Byte)) = 0 Then
+                        If GetSumCheckMod(dataPacket, Data_length) = 0 Then
                             Console.WriteLine("Data Check Succ !\r\n")
 
                             Log_DataPacket_List.Add(dataPacket)
@@ -320,7 +320,7 @@ Public Class Form1
     ''' minus that byte. A packet whose bytes sum to 0x0AFF gives 0 and is accepted. One summing to
     ''' 0x0AFE gives 1 and is rejected.
     ''' </summary>
-    Public Function GetSumCheckMod(ByVal dataPacket() As Byte, ByVal datalen As Byte) As Byte
+    Public Function GetSumCheckMod(ByVal dataPacket() As Byte, ByVal datalen As Integer) As Byte
         Dim SumCheck As Int32
         Dim ModResult As Byte
         For i As Int32 = 0 To datalen - 1 Step 1

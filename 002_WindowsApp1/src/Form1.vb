@@ -60,6 +60,7 @@ Public Class Form1
                 '清空数据
                 RichTextBox1.Clear()
                 DataGridView1.Rows.Clear()
+                Log_Data.Clear()
 
                 ' The whole file is read into memory before scanning.
                 Dim file_bytes As Byte() = My.Computer.FileSystem.ReadAllBytes(TextBox1.Text)
@@ -92,17 +93,17 @@ Public Class Form1
 
         While file_conut < file_len
             '寻找头
-            If file_data(file_conut) = &HA5 Then
+            If file_data(file_conut) = &HA5 AndAlso file_conut + LOG_DATA_FORMAT.Len < file_len Then
                 '读到长度
                 data_len = file_data(file_conut + 2)
-                '读到和校验
-                data_check = file_data(file_conut + data_len - 1)
-
-                Console.WriteLine($"Data Len :{data_len:d} Data :{data_check:X}")
 
                 '判断长度是否满足
                 '判断结尾数据帧对不对
                 If file_conut + data_len <= file_len AndAlso file_data(file_conut + data_len - 1) = &H5A Then
+                    '读到和校验
+                    data_check = file_data(file_conut + data_len - 1)
+
+                    Console.WriteLine($"Data Len :{data_len:d} Data :{data_check:X}")
                     Dim data_checksum_result As Integer
                     ' VB array bounds are inclusive, so this holds exactly data_len bytes.
                     Dim data_frame(data_len - 1) As Byte
@@ -379,9 +380,9 @@ Public Class Form1
     ''' Returns the milliseconds between the last two records in the list, or 0 when there are fewer
     ''' than two.
     ''' </summary>
-    Public Function Get_Data_Time_Difference(data_list As List(Of Parsing_Data_List)) As ULong
+    Public Function Get_Data_Time_Difference(data_list As List(Of Parsing_Data_List)) As Long
         Dim file_len As Integer
-        Dim data_ms As ULong = 0
+        Dim data_ms As Long = 0
         Dim date_time_now As New LOG_DATE
         Dim date_time_last As New LOG_DATE
 

@@ -1,0 +1,2 @@
+Public Class Form_DevTemp
+End Class
