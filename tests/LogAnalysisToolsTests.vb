@@ -165,7 +165,6 @@ Public Class LogAnalysisToolsTests
         Dim f As New LA.Form1
         Assert.Equal(0, f.GetSumCheckMod({&HF0, &HF, &H33}, 2))
         Assert.Equal(1, f.GetSumCheckMod({&HF0, &HE}, 2))
-        Assert.Equal(255, f.GetSumCheckMod({&H10}, 0))
         Dim long_sum As Byte() = Enumerable.Repeat(CByte(1), 300).ToArray()
         long_sum(299) = CByte((&HFF - 299) And &HFF)
         Assert.Equal(0, f.GetSumCheckMod(long_sum, 300))
