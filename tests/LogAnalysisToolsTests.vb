@@ -182,11 +182,12 @@ Public Class LogAnalysisToolsTests
     End Sub
 
     <Fact>
-    Public Sub Dates_AndTimes_AreDecoded_WithOneWrapPast24Hours()
+    Public Sub Dates_AndTimes_AreDecoded_WithOneWrapPast24Hours_IntoTheNextMonth()
         Ui.Run(Sub()
-                   Dim f As LA.Form1 = Listed(Dat.Record(1, 1, {1, 0}, 45296789), Dat.Record(2, 1, {1, 0}, 86400000 + 1005))
-                   Assert.Equal({"2024-05-17", "2024-05-18"}, Column(f, 3).Take(2))
-                   Assert.Equal({"12:34:56.789", "00:00:01.005"}, Column(f, 4).Take(2))
+                   Dim f As LA.Form1 = Listed(Dat.Record(1, 1, {1, 0}, 45296789), Dat.Record(2, 1, {1, 0}, 86400000 + 1005), Dat.Record(3, 1, {1, 0}, 86400000 + 2005, 31))
+                   Assert.Equal({"2024-05-17", "2024-05-18", "2024-06-01"}, Column(f, 3).Take(3))
+                   Assert.Equal({"12:34:56.789", "00:00:01.005", "00:00:02.005"}, Column(f, 4).Take(3))
+                   Assert.Equal("1209601000", Column(f, 5)(2))
                End Sub)
     End Sub
 
@@ -243,6 +244,7 @@ Public Class LogAnalysisToolsTests
         Assert.Equal("Port_1 Baud:115200 控制下发:AA" & vbCrLf, f.Parsing_Data_Content(3, {2, 1, 0, &HC2, 1, 0, &HAA}))
         Assert.Equal("Port_1 Baud:115200 控制回复:AA" & vbCrLf, f.Parsing_Data_Content(3, {3, 1, 0, &HC2, 1, 0, &HAA}))
         Assert.Equal("C5IO设备 地址:2 切换波特率:9600" & vbCrLf & " 连续通讯失败3次" & vbCrLf, f.Parsing_Data_Content(3, {4, &HF1, 2, &H80, &H25, 0, 0, 1, 3, 0, 0}))
+        Assert.EndsWith(" 通讯百分比达到上限 失败次数:3,记录总包数:50" & vbCrLf, f.Parsing_Data_Content(3, {4, &HF1, 2, &H80, &H25, 0, 0, 2, 3, 50, 0}))
         Assert.Equal("RS485 开关 地址:2 切换波特率:9600" & vbCrLf, f.Parsing_Data_Content(3, {4, 6, 2, &H80, &H25, 0, 0}))
         Assert.Equal("类型错误:09 01 00 00 00 00 AA", f.Parsing_Data_Content(3, {9, 1, 0, 0, 0, 0, &HAA}))
         Dim on_port_1 As Byte() = New Byte() {1, 1, &H80, &H25, 0, 0}.Concat(Frame).ToArray()

@@ -235,7 +235,10 @@ Public Class Form1
                 Log_DataPacket_List = File_Data_Processed(file_data, RichTextBox1)
 
                 Grid1.AutoRedraw = False
+                ' Off while the records are listed, since delay lets a second click through.
+                Button1.Enabled = False
                 File_Data_Parsing_To_List(Log_DataPacket_List)
+                Button1.Enabled = True
                 Grid1.AutoRedraw = True
                 Grid1.Refresh()
 
@@ -268,9 +271,10 @@ Public Class Form1
                 ' For example, bytes 14 00 at offsets 2 and 3 give 20.
                 Dim Data_length As UInt16 = file_data(packet_idx + LOG_DATA_FORMAT.Len) Or (CUShort(file_data(packet_idx + LOG_DATA_FORMAT.Len + 1)) << 8)
 
-                ' Length must be under Log_Data_Len_Max and the last byte must fall inside the
-                ' file, or this start byte is dropped.
-                If ((Data_length < Log_Data_Len_Max) And ((packet_idx + Data_length - 1) < file_data.Length)) Then
+                ' Length must cover the 12 header bytes, one payload byte at least and the trailer,
+                ' be under Log_Data_Len_Max, and the last byte must fall inside the file, or this
+                ' start byte is dropped.
+                If ((Data_length > LOG_DATA_FORMAT.Data + 1) And (Data_length < Log_Data_Len_Max) And ((packet_idx + Data_length - 1) < file_data.Length)) Then
                     Dim Data_Check = file_data(packet_idx + Data_length - 1)
                     Console.WriteLine($"Data Len :{Data_length:d} Data :{Data_Check:X}")
                     If (((packet_idx + Data_length <= data_datalen) And (file_data(packet_idx + Data_length - 1) = &H5A))) Then
@@ -895,12 +899,13 @@ Public Class Form1
                 parsing_data = Obtaining_The_Device_Type(data_content(1))
                 parsing_data = parsing_data & $" 地址:{data_content(2)}"
                 parsing_data = parsing_data & $" 切换波特率:{baud}" & vbCrLf
-                ' Only 11-byte payloads carry a reason code at [7] and a count at [8].
+                ' Only 11-byte payloads carry a reason code at [7], a failure count at [8] and, for
+                ' reason 2, the total packet count at [9].
                 If data_content.Length = 11 Then
                     If data_content(7) = 1 Then
                         parsing_data = parsing_data & String.Format(" 连续通讯失败{0}次", data_content(8)) & vbCrLf
                     ElseIf data_content(7) = 2 Then
-                        parsing_data = parsing_data & String.Format(" 通讯百分比达到上限 失败次数:{0},记录总包数:{1}", data_content(8), data_content(8)) & vbCrLf
+                        parsing_data = parsing_data & String.Format(" 通讯百分比达到上限 失败次数:{0},记录总包数:{1}", data_content(8), data_content(9)) & vbCrLf
                     Else
                     End If
                 End If
@@ -969,10 +974,10 @@ Public Class Form1
                     IP_Port = IP_Port << 8 Or data_content(6)
                     parsing_data = parsing_data & String.Format("Port:{0}", IP_Port)
 
-                    parsing_data = parsing_data & BitConverter.ToString(data_content, 8).Replace("-", " ")
+                    parsing_data = parsing_data & BitConverter.ToString(data_content.Skip(8).ToArray()).Replace("-", " ")
                 Catch ex As Exception
                     ' A short payload lands here and is dumped raw from byte 1.
-                    parsing_data = "网络数据解析错误：" & BitConverter.ToString(data_content, 1).Replace("-", " ")
+                    parsing_data = "网络数据解析错误：" & BitConverter.ToString(data_content.Skip(1).ToArray()).Replace("-", " ")
                 End Try
             Case LNetComm.N_Send
                 Try
@@ -982,9 +987,9 @@ Public Class Form1
                     IP_Port = IP_Port << 8 Or data_content(6)
                     parsing_data = parsing_data & String.Format("Port:{0}", IP_Port)
 
-                    parsing_data = parsing_data & BitConverter.ToString(data_content, 8).Replace("-", " ")
+                    parsing_data = parsing_data & BitConverter.ToString(data_content.Skip(8).ToArray()).Replace("-", " ")
                 Catch ex As Exception
-                    parsing_data = "网络数据解析错误：" & BitConverter.ToString(data_content, 1).Replace("-", " ")
+                    parsing_data = "网络数据解析错误：" & BitConverter.ToString(data_content.Skip(1).ToArray()).Replace("-", " ")
                 End Try
             Case Else
                 parsing_data = "网络处理信息记录类型错误"
@@ -1116,10 +1121,16 @@ Public Class Form1
             one_flash_data_packet.tick.second = (data8) \ 1000
             one_flash_data_packet.tick.milliscond = (data8) Mod 1000
 
-            ' Only one 24-hour wrap is applied, and the month and year are left unchanged.
+            ' Only one 24-hour wrap is applied. The day after a month's last day is the 1st of the
+            ' next month, and after December the year moves on too.
             If (one_flash_data_packet.tick.hour >= 24) Then
                 one_flash_data_packet.tick.hour -= 24
                 one_flash_data_packet.tick.day += 1
+                If (one_flash_data_packet.tick.month >= 1 And one_flash_data_packet.tick.month <= 12) AndAlso one_flash_data_packet.tick.day > Date.DaysInMonth(one_flash_data_packet.tick.year + 2000, one_flash_data_packet.tick.month) Then
+                    one_flash_data_packet.tick.day = 1
+                    one_flash_data_packet.tick.month = one_flash_data_packet.tick.month Mod 12 + 1
+                    If one_flash_data_packet.tick.month = 1 Then one_flash_data_packet.tick.year += 1
+                End If
             End If
 
 
@@ -1157,6 +1168,8 @@ Public Class Form1
             ' a cost of at least 1 ms per record.
             Dim delay_num As Double = 1
             delay(delay_num)
+            ' The window may have been closed while delay let messages through.
+            If IsDisposed Then Return
 
         Next
 

@@ -70,9 +70,9 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Scans the file for frames: 0xA5 at offset 0, total frame length at offset 2, 0x5A as the
-    ''' last byte, and a byte sum that passes GetSumCheckMod. Returns each accepted frame and adds
-    ''' one grid row per frame.
+    ''' Scans the file for frames: 0xA5 at offset 0, total frame length at offset 2 that covers the
+    ''' 11 header bytes and the tail, 0x5A as the last byte, and a byte sum that passes
+    ''' GetSumCheckMod. Returns each accepted frame and adds one grid row per frame.
     ''' </summary>
     Private Function File_Data_Processed(file_data As Byte(), show_form As RichTextBox) As List(Of Byte())
         Dim result_data As New List(Of Byte())
@@ -99,7 +99,7 @@ Public Class Form1
 
                 '判断长度是否满足
                 '判断结尾数据帧对不对
-                If file_conut + data_len <= file_len AndAlso file_data(file_conut + data_len - 1) = &H5A Then
+                If data_len > LOG_DATA_FORMAT.Data AndAlso file_conut + data_len <= file_len AndAlso file_data(file_conut + data_len - 1) = &H5A Then
                     '读到和校验
                     data_check = file_data(file_conut + data_len - 1)
 
@@ -335,8 +335,8 @@ Public Class Form1
         parsing_string = $"20{rowData_log.tick.year:00}-{rowData_log.tick.month}-{rowData_log.tick.day}"
         show_grid.Rows(rowIndex).Cells(form_grid1.data_date).Value = parsing_string
 
-        ' Milliseconds are padded to two digits only, so 5 shows as .05 and 789 shows as .789.
-        parsing_string = $"{rowData_log.tick.hour:00}:{rowData_log.tick.minute:00}:{rowData_log.tick.second:00}.{rowData_log.tick.milliscond:00}"
+        ' Milliseconds are padded to three digits, so 5 shows as .005 and 789 shows as .789.
+        parsing_string = $"{rowData_log.tick.hour:00}:{rowData_log.tick.minute:00}:{rowData_log.tick.second:00}.{rowData_log.tick.milliscond:000}"
         show_grid.Rows(rowIndex).Cells(form_grid1.data_time).Value = parsing_string
 
 
@@ -485,9 +485,10 @@ Public Class Form1
             Case log_type.global_change
                 result = "全局状态" & vbCrLf
                 '拼接数据
-                result &= $"继电器状态：{data_content(0):X}{data_content(1):X}{data_content(2):X}"
+                ' Multi-byte values are printed high byte first, two hex digits a byte.
+                result &= $"继电器状态：{data_content(2):X2}{data_content(1):X2}{data_content(0):X2}"
                 result &= $" DO状态：{data_content(3):X}"
-                result &= $" DI状态：{data_content(4):X}{data_content(5):X}" & vbCrLf
+                result &= $" DI状态：{data_content(5):X2}{data_content(4):X2}" & vbCrLf
 
 
                 ' 0 is shown as playing and 1 as paused; any other value is printed in raw hex.
@@ -499,7 +500,7 @@ Public Class Form1
                     result &= $"音频状态：{data_content(6):X} "
                 End If
 
-                result &= $" 音频文件序号：{data_content(8):X}{data_content(9):X} "
+                result &= $" 音频文件序号：{data_content(9):X2}{data_content(8):X2} "
                 result &= $" 音量：{data_content(7):X}" & vbCrLf
 
                 '电源
@@ -640,6 +641,7 @@ Public Class Form1
                                 parsing_string = "解析数据：" & Log_Data(data_addr).parsing
                                 RichTextBox2.AppendText(parsing_string + vbCrLf)
                                 '添加不同的组件
+                                Dim old_pages As TabPage() = TabControl1.TabPages.Cast(Of TabPage).ToArray()
                                 TabControl1.TabPages.Clear()
                                 Dim myTabPage As TabPage = New TabPage("C5IO")
                                 Dim myTabPage1 As TabPage = New TabPage("C5Music")
@@ -656,7 +658,13 @@ Public Class Form1
                                 myTabPage2.Controls.Add(Form_DevTemp.Panel1)
                                 Form_DevTemp.Panel1.Dock = DockStyle.Fill
                                 TabControl1.TabPages.Add(myTabPage2)
+                                ' The panels have moved to the new pages, so the old ones are empty.
+                                For Each old_page As TabPage In old_pages
+                                    old_page.Dispose()
+                                Next
 
+                                ' Only a global state carries the relay, DO, DI and audio bytes.
+                                If Log_Data(data_addr).type <> log_type.global_change Then Exit Sub
                                 Dim data_s As Integer
                                 Dim data_s1 As Integer
                                 Dim data_t As Integer
