@@ -1,5 +1,5 @@
 ' Stand-in for the commercial FlexCell grid control, which no package registry serves. Written from
-' the calls in 001_LogAnalysisTools (Form1.vb, Form1.Designer.vb), with only the members they use,
+' the calls in LogAnalysisTools (Form1.vb, Form1.Designer.vb), with only the members they use,
 ' on a DataGridView. Row 0 is the header row and column 0 the row-number column, so grid cell
 ' (r, c) with r, c >= 1 is cell (r - 1, c - 1) of the DataGridView.
 
