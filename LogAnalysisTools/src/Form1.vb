@@ -587,19 +587,19 @@ Public Class Form1
     Public Function Parsing_Data_Type(ByVal data_type As Byte) As String
         Dim type_str As String
         Select Case data_type
-            Case 1
+            Case log_type.Launcher
                 type_str = "Launcher信息"
-            Case 2
+            Case log_type.SYS_Record
                 type_str = "RCU运行信息"
-            Case 3
+            Case log_type.Device_COMM
                 type_str = "设备通讯"
-            Case 4
+            Case log_type.Device_Online
                 type_str = "设备通讯状态"
-            Case 5
+            Case log_type.Global_Parameters
                 type_str = "全局状态"
-            Case 6
+            Case log_type.Net_COMM
                 type_str = "网络通讯"
-            Case 7
+            Case log_type.Logic_Record
                 type_str = "逻辑处理"
             Case Else
                 type_str = "类型错误"
@@ -612,19 +612,19 @@ Public Class Form1
     ''' </summary>
     Public Function Judge_Data_Type_Correct(ByVal data_type As Byte) As Byte
         Select Case data_type
-            Case 1
+            Case log_type.Launcher
                 Return 0
-            Case 2
+            Case log_type.SYS_Record
                 Return 0
-            Case 3
+            Case log_type.Device_COMM
                 Return 0
-            Case 4
+            Case log_type.Device_Online
                 Return 0
-            Case 5
+            Case log_type.Global_Parameters
                 Return 0
-            Case 6
+            Case log_type.Net_COMM
                 Return 0
-            Case 7
+            Case log_type.Logic_Record
                 Return 0
             Case Else
                 Return 1
@@ -632,27 +632,27 @@ Public Class Form1
     End Function
 
     ''' <summary>
-    ''' The Case values 1-7 match log_type, and the matching parser receives only the payload,
-    ''' without header or trailer.
+    ''' Each log_type has its own parser, which receives only the payload, without header or
+    ''' trailer.
     ''' </summary>
     Public Function Parsing_Data_Content(ByVal data_type As Byte, ByVal data_content() As Byte) As String
         Dim parsing_data As String = "无"
         Dim deicve1 As Device_Temp = New Device_Temp
 
         Select Case data_type
-            Case 1
+            Case log_type.Launcher
                 parsing_data = Parsing_LogData_Launcher_Content(data_content)
-            Case 2
+            Case log_type.SYS_Record
                 parsing_data = Parsing_LogData_SYS_Record_Content(data_content)
-            Case 3
+            Case log_type.Device_COMM
                 parsing_data = Parsing_LogData_Device_COMM_Content(data_content)
-            Case 4
+            Case log_type.Device_Online
                 parsing_data = Parsing_LogData_Device_Online_Content(data_content)
-            Case 5
+            Case log_type.Global_Parameters
                 parsing_data = Parsing_LogData_Global_Parameters_Content(data_content)
-            Case 6
+            Case log_type.Net_COMM
                 parsing_data = Parsing_LogData_Net_COMM_Content(data_content)
-            Case 7
+            Case log_type.Logic_Record
                 parsing_data = Parsing_LogData_Logic_Record_Content(data_content)
             Case Else
                 parsing_data = " 数据类型错误"
@@ -1143,11 +1143,11 @@ Public Class Form1
             Dim parsing_string As String = BitConverter.ToString(data_content)
             parsing_string = parsing_string.Replace("-", " ")
             Console.WriteLine(String.Format("parsing_string:{0}", parsing_string))
-            PELRETIA_INFO.Debug_Info_Display_On_Window(0, parsing_string, Color.Tan)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.File_Info, parsing_string, Color.Tan)
 
             parsing_string = String.Format("Data SN:{0:d} TYPE:{1:d} Len:{2:d} data_date:{3:X} hour_tick:{4:X}", one_flash_data_packet.sn, one_flash_data_packet.type, one_flash_data_packet.len, data16, data32)
             Console.WriteLine(parsing_string)
-            PELRETIA_INFO.Debug_Info_Display_On_Window(0, parsing_string, Color.SlateGray)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.File_Info, parsing_string, Color.SlateGray)
 
             one_flash_data_packet.parsing = Parsing_Data_Content(one_flash_data_packet.type, data_content)
 
@@ -1156,7 +1156,7 @@ Public Class Form1
             ' and the first record gets 0.
             one_flash_data_packet.interval_time = Get_Data_Time_Difference2(Log_Data, one_flash_data_packet)
 
-            PELRETIA_INFO.Debug_Info_Display_On_Window(0, one_flash_data_packet.parsing, Color.Magenta)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.File_Info, one_flash_data_packet.parsing, Color.Magenta)
 
             Log_Data.Add(one_flash_data_packet)
 
@@ -1189,7 +1189,7 @@ Public Class Form1
         Dim list_cont As Integer = (data_list.Count - 1)
         Dim msg As String = $"List Count:{list_cont} Rows:{show_grid.Rows}"
         Console.WriteLine(msg)
-        PELRETIA_INFO.Debug_Info_Display_On_Window(0, msg, Color.Blue)
+        PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.File_Info, msg, Color.Blue)
         ' Columns are fixed here: 1 type, 2 serial, 3 date, 4 time, 5 interval, 6 length, 7 parsed
         ' text. This order does not follow form_grid1.
         show_grid.Cell(data_list.Count, 1).Text = Parsing_Data_Type(data_list(list_cont).type)
@@ -1336,9 +1336,9 @@ Public Class Form1
             Dim list_index As Long = (Grid1.ActiveCell.Row) - 1
             Dim msg As String
             msg = "Grid1_Row Data:" & BitConverter.ToString(Log_Data(list_index).data).Replace("-", " ") & vbCrLf
-            PELRETIA_INFO.Debug_Display_Clear(1)
+            PELRETIA_INFO.Debug_Display_Clear(DEBUG_WIN.Content_Info)
             msg = "日志原始数据：" & BitConverter.ToString(Log_Data(list_index).original_data).Replace("-", " ")
-            PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
 
             msg = $"<序号>：{Log_Data(list_index).sn}" + vbTab
             msg = msg & "<类型>：" & Parsing_Data_Type(Log_Data(list_index).type) + vbTab
@@ -1346,14 +1346,14 @@ Public Class Form1
             msg = msg & "<时间>：" & String.Format("20{0:00}-{1:00}-{2:00} ", Log_Data(list_index).tick.year, Log_Data(list_index).tick.month, Log_Data(list_index).tick.day) _
             & String.Format("{0:00}:{1:00}:{2:00}.{3:000}", Log_Data(list_index).tick.hour, Log_Data(list_index).tick.minute, Log_Data(list_index).tick.second, Log_Data(list_index).tick.milliscond)
 
-            PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
 
             msg = $"<间隔时间>：{Log_Data(list_index).interval_time}" & "ms"
-            PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
 
             msg = "<记录内容>：" & BitConverter.ToString(Log_Data(list_index).data).Replace("-", " ") & vbCrLf
 
-            PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+            PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
 
             ' Only Device_COMM records are parsed again with relay decoding. SYS_Record repeats
             ' the stored text, and other types show only raw bytes.
@@ -1361,12 +1361,12 @@ Public Class Form1
 
                 msg = "解析串口数据 内容详细：" & Expatiation_Parsing_Data_Content(log_type.Device_COMM, Log_Data(list_index).data)
 
-                PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+                PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
 
             ElseIf Log_Data(list_index).type = log_type.SYS_Record Then
 
                 msg = "内容详细：" & Log_Data(list_index).parsing
-                PELRETIA_INFO.Debug_Info_Display_On_Window(1, msg, Color.Black)
+                PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
             Else
 
             End If

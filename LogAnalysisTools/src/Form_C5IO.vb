@@ -3,7 +3,6 @@ Imports Log_Analysis_Tools.PELRETIA_INFO
 Public Class Form_C5IO
     ''' <summary>
     ''' Command byte values as they appear at byte 6 of a control packet.
-    ''' Parse_ControlData_Protocol_Content matches the same literal values.
     ''' </summary>
     Enum CMD
         Inquire = &H20
@@ -398,22 +397,22 @@ Public Class Form_C5IO
     Public Function Parse_ControlData_Protocol_Content(data() As Byte, ByRef parsing_str As String) As Byte
 
         Select Case data(6)
-            Case &H20   '查询
+            Case CMD.Inquire   '查询
                 parsing_str = parsing_str & "PELRETIA_IO 查询命令" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 查询命令")
-            Case &H25   '设置DI状态
+            Case CMD.Set_DI   '设置DI状态
                 parsing_str = parsing_str & "PELRETIA_IO 设置DI状态" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 设置DI状态")
-            Case &H23   '设置DO状态
+            Case CMD.Set_DO   '设置DO状态
                 parsing_str = parsing_str & "PELRETIA_IO 设置DO状态" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 设置DO状态")
-            Case &H24   '设置DO点动状态
+            Case CMD.Set_DO_Inching   '设置DO点动状态
                 parsing_str = parsing_str & "PELRETIA_IO 设置DO点动状态" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 设置DO点动状态")
-            Case &H21   '设置继电器状态
+            Case CMD.Set_Relay   '设置继电器状态
                 parsing_str = parsing_str & "PELRETIA_IO 设置继电器状态" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 设置继电器状态")
-            Case &H22   '设置继电器点动状态
+            Case CMD.Set_Relay_Inching   '设置继电器点动状态
                 parsing_str = parsing_str & "PELRETIA_IO 设置继电器点动状态" & vbCrLf
                 DEBUG_Printf("PELRETIA_IO 设置继电器点动状态")
             Case Else

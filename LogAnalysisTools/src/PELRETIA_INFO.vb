@@ -63,7 +63,7 @@ Module PELRETIA_INFO
         str2 = str
         ' Type follows DEBUG_WIN, and other values show nothing.
         Select Case (type)
-            Case 0
+            Case DEBUG_WIN.File_Info
                 If (Form1.CheckBox1.Checked) Then
                     ' The caret moves to the end before the colour is set, so only the appended
                     ' text takes it.
@@ -71,7 +71,7 @@ Module PELRETIA_INFO
                     Form1.RichTextBox1.SelectionColor = col
                     Form1.RichTextBox1.AppendText(str2 & vbCrLf)
                 End If
-            Case 1
+            Case DEBUG_WIN.Content_Info
                 If (Form1.CheckBox2.Checked) Then
                     Form1.RichTextBox2.SelectionStart = Form1.RichTextBox2.TextLength
                     Form1.RichTextBox2.SelectionColor = col
@@ -81,9 +81,9 @@ Module PELRETIA_INFO
     End Sub
     Sub Debug_Display_Clear(ByVal type As Byte)
         Select Case (type)
-            Case 0 'file_info
+            Case DEBUG_WIN.File_Info
                 Form1.RichTextBox1.Clear()
-            Case 1 'content_info
+            Case DEBUG_WIN.Content_Info
                 Form1.RichTextBox2.Clear()
         End Select
     End Sub

@@ -95,7 +95,7 @@ Public Class Form1
             '寻找头
             If file_data(file_conut) = &HA5 AndAlso file_conut + LOG_DATA_FORMAT.Len < file_len Then
                 '读到长度
-                data_len = file_data(file_conut + 2)
+                data_len = file_data(file_conut + LOG_DATA_FORMAT.Len)
 
                 '判断长度是否满足
                 '判断结尾数据帧对不对
@@ -175,8 +175,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Byte offsets within a frame: Hand=0, SN=1, Len=2, Check=3, Date_H=4, Date_L=5, Type=6,
-    ''' Time8B..Time32B=7..10 (lowest byte first), Data=11. Parsing_a_piece_of_data reads these
-    ''' offsets directly.
+    ''' Time8B..Time32B=7..10 (lowest byte first), Data=11.
     ''' </summary>
     Public Enum LOG_DATA_FORMAT
         Hand
@@ -279,15 +278,15 @@ Public Class Form1
         '数据赋值
         rowData_log.original_data = file_data
         '序号
-        rowData_log.sn = file_data(1)
+        rowData_log.sn = file_data(LOG_DATA_FORMAT.SN)
         '类型
-        rowData_log.type = file_data(6)
+        rowData_log.type = file_data(LOG_DATA_FORMAT.Type)
         ' Example: a frame length of 25 gives len 14. The payload is then 13 bytes at offsets
         ' 11..23, and the tail is at offset 24.
-        rowData_log.len = file_data(2) - 11
+        rowData_log.len = file_data(LOG_DATA_FORMAT.Len) - LOG_DATA_FORMAT.Data
         '时间处理
-        data_date = (file_data(5) And &HFF)
-        data_temp = file_data(4)
+        data_date = (file_data(LOG_DATA_FORMAT.Date_L) And &HFF)
+        data_temp = file_data(LOG_DATA_FORMAT.Date_H)
         data_date = data_date Or (CInt(data_temp) << 8)
         '添加数据
         show_grid.Rows(rowIndex).Cells(form_grid1.sn).Value = rowData_log.sn
@@ -301,12 +300,12 @@ Public Class Form1
 
 
         ' Milliseconds since the start of the day, as 4 bytes with the lowest first.
-        data_tick_time = CInt(file_data(7))
-        data_temp = file_data(8)
+        data_tick_time = file_data(LOG_DATA_FORMAT.Time8B)
+        data_temp = file_data(LOG_DATA_FORMAT.Time16B)
         data_tick_time = data_tick_time Or (CInt(data_temp) << 8)
-        data_temp = file_data(9)
+        data_temp = file_data(LOG_DATA_FORMAT.Time24B)
         data_tick_time = data_tick_time Or (CInt(data_temp) << 16)
-        data_temp = file_data(10)
+        data_temp = file_data(LOG_DATA_FORMAT.Time32B)
         data_tick_time = data_tick_time Or (CInt(data_temp) << 24)
 
         ' Bits 10-14 hold the year after 2000, bits 5-9 the month and bits 0-4 the day. Example:
@@ -348,7 +347,7 @@ Public Class Form1
 
         parsing_byte = rowData_log.len - 1
         ReDim data_rev(parsing_byte - 1)
-        Array.Copy(file_data, 11, data_rev, 0, parsing_byte)
+        Array.Copy(file_data, LOG_DATA_FORMAT.Data, data_rev, 0, parsing_byte)
         rowData_log.data = data_rev
         '添加数据
         parsing_string = BitConverter.ToString(data_rev)
