@@ -128,7 +128,7 @@ Public Class Form1
         Public original_data() As Byte
         Public type As Byte
         Public sn As Byte
-        Public tick As Log_Analysis_Tools.Form1.LOG_DATE = New Log_Analysis_Tools.Form1.LOG_DATE
+        Public tick As LOG_DATE = New LOG_DATE
         Public len As Integer
         Public interval_time As Long
         Public data() As Byte
@@ -146,7 +146,7 @@ Public Class Form1
     ''' <summary>
     ''' Parsed records in file order. Grid1 row n shows item n - 1.
     ''' </summary>
-    Private Log_Data As List(Of Log_Analysis_Tools.Form1.Parsing_Data_List) = New List(Of Log_Analysis_Tools.Form1.Parsing_Data_List)
+    Private Log_Data As List(Of Parsing_Data_List) = New List(Of Parsing_Data_List)
     Private g_DataTotalLen As ULong = 0
     Private g_DataProcessingIdx As ULong = 0
     ''' <summary>
@@ -160,7 +160,7 @@ Public Class Form1
     ''' </summary>
     Public Sub delay(ByRef Interval As Double) 'hardware-independent delay routine
         Dim startTime As DateTime = DateTime.Now
-        Dim totaltime As Double = CDbl(Interval) * 10000
+        Dim totaltime As Double = Interval * 10000
         While (DateTime.Now.Ticks - startTime.Ticks < totaltime)
             Application.DoEvents()
         End While
@@ -170,7 +170,7 @@ Public Class Form1
     ''' </summary>
     Public Sub delay_us(ByRef Interval As Double) 'hardware-independent delay routine
         Dim startTime As DateTime = DateTime.Now
-        Dim totaltime As Double = CDbl(Interval) * 10
+        Dim totaltime As Double = Interval * 10
         While (DateTime.Now.Ticks - startTime.Ticks < totaltime)
             Application.DoEvents()
         End While
@@ -231,8 +231,7 @@ Public Class Form1
 
                 Dim file_data() As Byte
                 file_data = My.Computer.FileSystem.ReadAllBytes(TextBox1.Text)
-                Dim Log_DataPacket_List As List(Of Byte()) = New List(Of Byte())
-                Log_DataPacket_List = File_Data_Processed(file_data, RichTextBox1)
+                Dim Log_DataPacket_List As List(Of Byte()) = File_Data_Processed(file_data, RichTextBox1)
 
                 Grid1.AutoRedraw = False
                 ' Off while the records are listed, since delay lets a second click through.
@@ -257,8 +256,8 @@ Public Class Form1
 
         Dim packet_idx As UInteger = 0
 
-        data_datalen = CType(file_data.Length, UInteger)
-        Console.WriteLine("File Data Len:" & CType(data_datalen, String))
+        data_datalen = file_data.Length
+        Console.WriteLine("File Data Len:" & data_datalen)
         g_DataTotalLen = data_datalen
         While packet_idx < data_datalen
             g_DataProcessingIdx = packet_idx
@@ -331,7 +330,7 @@ Public Class Form1
             SumCheck = SumCheck + dataPacket(i)
             SumCheck = SumCheck And &HFF
         Next i
-        ModResult = CType(&HFF - SumCheck, Byte)
+        ModResult = &HFF - SumCheck
 
         Return ModResult
     End Function
@@ -346,7 +345,7 @@ Public Class Form1
         Dim data8 As Integer
         Dim msg As String
         Dim grid_line As Integer
-        Dim one_flash_data_packet As Log_Analysis_Tools.Form1.Parsing_Data_List = New Log_Analysis_Tools.Form1.Parsing_Data_List
+        Dim one_flash_data_packet As Parsing_Data_List = New Parsing_Data_List
 
         grid_line = show_grid.Rows.Add()
         grid_line = show_grid.Rows.Count
@@ -450,10 +449,10 @@ Public Class Form1
     ''' Milliseconds between the last two list entries, so it is called after the Add. Returns 0
     ''' with fewer than two entries.
     ''' </summary>
-    Public Function Get_Data_Time_Difference(ByVal data_list As List(Of Log_Analysis_Tools.Form1.Parsing_Data_List)) As Long
+    Public Function Get_Data_Time_Difference(ByVal data_list As List(Of Parsing_Data_List)) As Long
         Dim Time_Difference As Long = 0
-        Dim time_t_one As LOG_DATE = New Form1.LOG_DATE
-        Dim time_t_two As LOG_DATE = New Form1.LOG_DATE
+        Dim time_t_one As LOG_DATE = New LOG_DATE
+        Dim time_t_two As LOG_DATE = New LOG_DATE
         Dim list_cont As Integer = data_list.Count
 
         Console.WriteLine(String.Format("now list num:{0:00}", list_cont))
@@ -514,10 +513,10 @@ Public Class Form1
     ''' Milliseconds from the last list entry to the given record, which is not yet in the list.
     ''' Returns 0 when the list is empty.
     ''' </summary>
-    Public Function Get_Data_Time_Difference2(ByVal data_list As List(Of Log_Analysis_Tools.Form1.Parsing_Data_List), ByVal data As Log_Analysis_Tools.Form1.Parsing_Data_List) As Long
+    Public Function Get_Data_Time_Difference2(ByVal data_list As List(Of Parsing_Data_List), ByVal data As Parsing_Data_List) As Long
         Dim Time_Difference As Long = 0
-        Dim time_t_one As LOG_DATE = New Form1.LOG_DATE
-        Dim time_t_two As LOG_DATE = New Form1.LOG_DATE
+        Dim time_t_one As LOG_DATE = New LOG_DATE
+        Dim time_t_two As LOG_DATE = New LOG_DATE
         Dim list_cont As Integer = data_list.Count
 
         Console.WriteLine(String.Format("now list num:{0:00}", list_cont))
@@ -637,7 +636,6 @@ Public Class Form1
     ''' </summary>
     Public Function Parsing_Data_Content(ByVal data_type As Byte, ByVal data_content() As Byte) As String
         Dim parsing_data As String = "无"
-        Dim deicve1 As Device_Temp = New Device_Temp
 
         Select Case data_type
             Case log_type.Launcher
@@ -878,7 +876,7 @@ Public Class Form1
         End If
         ' The upper bound is Length - 7, which gives Length - 6 elements. A 10-byte payload yields
         ' the 4 frame bytes at [6..9].
-        Dim buf(CType((data_content.Length - 1) - 6, Integer)) As Byte
+        Dim buf((data_content.Length - 1) - 6) As Byte
         Array.Copy(data_content, 6, buf, 0, data_content.Length - 6)
 
 
@@ -1071,7 +1069,7 @@ Public Class Form1
         tb_DataLen.Text = data_datalen
         For pac_idx As Integer = 0 To data_datalen - 1
             tb_DataProcessingIdx.Text = pac_idx
-            Dim one_flash_data_packet As Log_Analysis_Tools.Form1.Parsing_Data_List = New Log_Analysis_Tools.Form1.Parsing_Data_List
+            Dim one_flash_data_packet As Parsing_Data_List = New Parsing_Data_List
             Dim data32 As Integer
             Dim data16 As Integer
             Dim data8 As Integer
@@ -1166,8 +1164,7 @@ Public Class Form1
 
             ' DoEvents inside delay lets the counters and grid repaint while a long file loads, at
             ' a cost of at least 1 ms per record.
-            Dim delay_num As Double = 1
-            delay(delay_num)
+            delay(1)
             ' The window may have been closed while delay let messages through.
             If IsDisposed Then Return
 
@@ -1179,7 +1176,7 @@ Public Class Form1
     ''' <summary>
     ''' Writes only the last list entry, so call it once after every Add.
     ''' </summary>
-    Public Sub Grid_ADD_LOG_Data(ByVal data_list As List(Of Log_Analysis_Tools.Form1.Parsing_Data_List), ByVal show_grid As FlexCell.Grid)
+    Public Sub Grid_ADD_LOG_Data(ByVal data_list As List(Of Parsing_Data_List), ByVal show_grid As FlexCell.Grid)
         ' Row 0 is the header and record n sits in row n. With the starting 6 rows, the first five
         ' records reuse empty rows and the sixth adds row 6.
         If (data_list.Count > (show_grid.Rows - 1)) Then
@@ -1215,7 +1212,7 @@ Public Class Form1
         Dim parsing_data As String
         Dim baud As UInt32
 
-        Dim buf(CType((data_content.Length - 1) - 6, Integer)) As Byte
+        Dim buf((data_content.Length - 1) - 6) As Byte
         Array.Copy(data_content, 6, buf, 0, data_content.Length - 6)
 
 
@@ -1261,7 +1258,6 @@ Public Class Form1
     ''' </summary>
     Public Function Expatiation_Parsing_Data_Content(ByVal data_type As Byte, ByVal data_content() As Byte) As String
         Dim parsing_data As String = "无"
-        Dim deicve1 As Device_Temp = New Device_Temp
 
         Select Case data_type
             Case log_type.Launcher
@@ -1335,7 +1331,6 @@ Public Class Form1
             ' in the Catch.
             Dim list_index As Long = (Grid1.ActiveCell.Row) - 1
             Dim msg As String
-            msg = "Grid1_Row Data:" & BitConverter.ToString(Log_Data(list_index).data).Replace("-", " ") & vbCrLf
             PELRETIA_INFO.Debug_Display_Clear(DEBUG_WIN.Content_Info)
             msg = "日志原始数据：" & BitConverter.ToString(Log_Data(list_index).original_data).Replace("-", " ")
             PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)

@@ -1,5 +1,3 @@
-Imports Log_Analysis_Tools.PELRETIA_INFO
-
 Public Class Form_C5IO
     ''' <summary>
     ''' Command byte values as they appear at byte 6 of a control packet.
@@ -307,11 +305,11 @@ Public Class Form_C5IO
             For Number = 0 To Start_DO_bit - 1
                 ' DO n is bit n-1 of the DO mask. In the 17-byte layout that mask is the single
                 ' byte 13.
-                Dev_State.DO_State(Number) = CByte((Dev_State.DO_Level >> Number) And &H1)
+                Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
             Next
             For Number = 0 To Start_Relay_bit - 1
-                Dev_State.Relay_State(Number) = CByte((Dev_State.Relay_Level >> Number) And &H1)
+                Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
             Next
         ElseIf IO_Dev_Type = 2 Then     'C12IO
@@ -338,11 +336,11 @@ Public Class Form_C5IO
             DEBUG_Printf(String.Format("DO_Level:{0:X} Relay_Level:{1:X}", Dev_State.DO_Level, Dev_State.Relay_Level))
 
             For Number = 0 To Start_DO_bit - 1
-                Dev_State.DO_State(Number) = CByte((Dev_State.DO_Level >> Number) And &H1)
+                Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
             Next
             For Number = 0 To Start_Relay_bit - 1
-                Dev_State.Relay_State(Number) = CByte((Dev_State.Relay_Level >> Number) And &H1)
+                Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
             Next
         ElseIf IO_Dev_Type = 3 Then     'CSIO
@@ -374,12 +372,12 @@ Public Class Form_C5IO
             DEBUG_Printf(String.Format("DI_Level:{0:X}  DO_Level:{1:X}  Relay_Level:{2:X}", Dev_State.DI_Level, Dev_State.DO_Level, Dev_State.Relay_Level))
 
             For Number = 0 To Start_DO_bit - 1
-                Dev_State.DO_State(Number) = CByte((Dev_State.DO_Level >> Number) And &H1)
+                Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
                 DEBUG_Printf(String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number))))
             Next
             For Number = 0 To Start_Relay_bit - 1
-                Dev_State.Relay_State(Number) = CByte((Dev_State.Relay_Level >> Number) And &H1)
+                Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
                 DEBUG_Printf(String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number))))
             Next

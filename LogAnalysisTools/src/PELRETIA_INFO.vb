@@ -59,8 +59,6 @@ Module PELRETIA_INFO
 
     ''调试信息显示到信息框上去
     Sub Debug_Info_Display_On_Window(ByVal type As Byte, ByVal str As String, ByVal col As Drawing.Color)
-        Dim str2 As String
-        str2 = str
         ' Type follows DEBUG_WIN, and other values show nothing.
         Select Case (type)
             Case DEBUG_WIN.File_Info
@@ -69,13 +67,13 @@ Module PELRETIA_INFO
                     ' text takes it.
                     Form1.RichTextBox1.SelectionStart = Form1.RichTextBox1.TextLength
                     Form1.RichTextBox1.SelectionColor = col
-                    Form1.RichTextBox1.AppendText(str2 & vbCrLf)
+                    Form1.RichTextBox1.AppendText(str & vbCrLf)
                 End If
             Case DEBUG_WIN.Content_Info
                 If (Form1.CheckBox2.Checked) Then
                     Form1.RichTextBox2.SelectionStart = Form1.RichTextBox2.TextLength
                     Form1.RichTextBox2.SelectionColor = col
-                    Form1.RichTextBox2.AppendText(str2 & vbCrLf)
+                    Form1.RichTextBox2.AppendText(str & vbCrLf)
                 End If
         End Select
     End Sub

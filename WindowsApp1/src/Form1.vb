@@ -1,5 +1,4 @@
 Imports System.IO
-Imports WindowsApp1.Form1
 
 Public Class Form1
 
@@ -287,7 +286,7 @@ Public Class Form1
         '时间处理
         data_date = (file_data(LOG_DATA_FORMAT.Date_L) And &HFF)
         data_temp = file_data(LOG_DATA_FORMAT.Date_H)
-        data_date = data_date Or (CInt(data_temp) << 8)
+        data_date = data_date Or (data_temp << 8)
         '添加数据
         show_grid.Rows(rowIndex).Cells(form_grid1.sn).Value = rowData_log.sn
         show_grid.Rows(rowIndex).Cells(form_grid1.type).Value = Parsing_Data_Type(rowData_log.type)
@@ -302,11 +301,11 @@ Public Class Form1
         ' Milliseconds since the start of the day, as 4 bytes with the lowest first.
         data_tick_time = file_data(LOG_DATA_FORMAT.Time8B)
         data_temp = file_data(LOG_DATA_FORMAT.Time16B)
-        data_tick_time = data_tick_time Or (CInt(data_temp) << 8)
+        data_tick_time = data_tick_time Or (data_temp << 8)
         data_temp = file_data(LOG_DATA_FORMAT.Time24B)
-        data_tick_time = data_tick_time Or (CInt(data_temp) << 16)
+        data_tick_time = data_tick_time Or (data_temp << 16)
         data_temp = file_data(LOG_DATA_FORMAT.Time32B)
-        data_tick_time = data_tick_time Or (CInt(data_temp) << 24)
+        data_tick_time = data_tick_time Or (data_temp << 24)
 
         ' Bits 10-14 hold the year after 2000, bits 5-9 the month and bits 0-4 the day. Example:
         ' 0x3086 gives year 12, month 4, day 6, shown as 2012-4-6.
@@ -672,20 +671,20 @@ Public Class Form1
                                 ' byte 3, and DI is bytes 4-5 with byte 4 low.
                                 data_s = Log_Data(data_addr).data(2)
                                 data_s <<= 8
-                                data_s = data_s Or CInt(Log_Data(data_addr).data(1))
+                                data_s = data_s Or Log_Data(data_addr).data(1)
                                 data_s <<= 8
-                                data_s = data_s Or CInt(Log_Data(data_addr).data(0))
+                                data_s = data_s Or Log_Data(data_addr).data(0)
 
                                 data_s1 = Log_Data(data_addr).data(3)
 
                                 data_t = Log_Data(data_addr).data(5)
                                 data_t <<= 8
-                                data_t = data_t Or CInt(Log_Data(data_addr).data(4))
+                                data_t = data_t Or Log_Data(data_addr).data(4)
                                 Form_C5IO.Set_C5IO_Show_Status(data_s, data_s1, data_t)
                                 '解析C5Music
                                 data_s1 = Log_Data(data_addr).data(9)
                                 data_s1 <<= 8
-                                data_s1 = data_s1 Or CInt(Log_Data(data_addr).data(8))
+                                data_s1 = data_s1 Or Log_Data(data_addr).data(8)
 
                                 data_s = Log_Data(data_addr).data(6)
 
