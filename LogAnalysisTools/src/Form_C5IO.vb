@@ -218,34 +218,32 @@ Public Class Form_C5IO
         DEBUG_Printf("C5IO回复数据内容解析")
 
         '判断设备信息
-        Dim Start_DI_bit As Byte
-        Dim Start_DO_bit As Byte
-        Dim Start_Relay_bit As Byte
+        Dim DI_Num As Byte
+        Dim DO_Num As Byte
+        Dim Relay_Num As Byte
         Dim IO_Dev_Type As Byte
         ' The length byte alone picks the layout: 17 bytes for C5IO, 23 for C12IO and 31 for CSIO.
         ' Any other length leaves IO_Dev_Type at 0. Then only the status line is appended, and the
         ' function still returns 0.
         If (data(4) = 17) Then
             IO_Dev_Type = 1
-            Start_DI_bit = 7
-            Start_DO_bit = 5
-            ' The Start_*_bit values are channel counts used as loop bounds below, not bit
-            ' positions.
-            Start_Relay_bit = 20
+            DI_Num = 7
+            DO_Num = 5
+            Relay_Num = 20
             parsing_str = parsing_str & "C5IO回复数据解析 "
             DEBUG_Printf("C5IO回复数据解析")
         ElseIf (data(4) = 23) Then
             IO_Dev_Type = 2
-            Start_DI_bit = 13
-            Start_DO_bit = 5
-            Start_Relay_bit = 13
+            DI_Num = 13
+            DO_Num = 5
+            Relay_Num = 13
             parsing_str = parsing_str & "C12IO回复数据解析 "
             DEBUG_Printf("C12IO回复数据解析")
         ElseIf (data(4) = 31) Then
             IO_Dev_Type = 3
-            Start_DI_bit = 13
-            Start_DO_bit = 5
-            Start_Relay_bit = 24
+            DI_Num = 13
+            DO_Num = 5
+            Relay_Num = 24
             parsing_str = parsing_str & "CSIO回复数据解析 "
             DEBUG_Printf("CSIO回复数据解析")
         End If
@@ -280,7 +278,7 @@ Public Class Form_C5IO
         End Select
 
         If IO_Dev_Type = 1 Then         'C5IO
-            For Number = 0 To Start_DI_bit - 1
+            For Number = 0 To DI_Num - 1
                 ' Each DI uses two bits, four DIs per byte, with types from byte 8 and states from
                 ' byte 10. For DI6 (Number 5) this reads byte 8 + 5\4 = 9, shifted by (5 Mod 4)*2
                 ' = 2, so bits 2-3 of byte 9.
@@ -302,18 +300,18 @@ Public Class Form_C5IO
             parsing_str = parsing_str & (String.Format("DO_Level:{0:X} Relay_Level:{1:X}", Dev_State.DO_Level, Dev_State.Relay_Level)) & vbCrLf
             DEBUG_Printf(String.Format("DO_Level:{0:X} Relay_Level:{1:X}", Dev_State.DO_Level, Dev_State.Relay_Level))
 
-            For Number = 0 To Start_DO_bit - 1
+            For Number = 0 To DO_Num - 1
                 ' DO n is bit n-1 of the DO mask. In the 17-byte layout that mask is the single
                 ' byte 13.
                 Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
             Next
-            For Number = 0 To Start_Relay_bit - 1
+            For Number = 0 To Relay_Num - 1
                 Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
             Next
         ElseIf IO_Dev_Type = 2 Then     'C12IO
-            For Number = 0 To Start_DI_bit - 1
+            For Number = 0 To DI_Num - 1
                 ' With 13 DIs, types fill four bytes (8-11) and states start at byte 12. DI13
                 ' (Number 12) reads bits 0-1 of byte 11.
                 Dev_State.DI_Type(Number) = (data(8 + (Number \ 4)) >> ((Number Mod 4) * 2)) And &H03
@@ -335,11 +333,11 @@ Public Class Form_C5IO
             parsing_str = parsing_str & (String.Format("DO_Level:{0:X} Relay_Level:{1:X}", Dev_State.DO_Level, Dev_State.Relay_Level)) & vbCrLf
             DEBUG_Printf(String.Format("DO_Level:{0:X} Relay_Level:{1:X}", Dev_State.DO_Level, Dev_State.Relay_Level))
 
-            For Number = 0 To Start_DO_bit - 1
+            For Number = 0 To DO_Num - 1
                 Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
             Next
-            For Number = 0 To Start_Relay_bit - 1
+            For Number = 0 To Relay_Num - 1
                 Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
             Next
@@ -351,7 +349,7 @@ Public Class Form_C5IO
             parsing_str = parsing_str & String.Format("RTC时间：20{0,2}-{1,2}-{2,2} {3,2}:{4,2}:{5,2} 星期{6,2}",
                                                       data(24), data(25), data(26), data(27), data(28), data(29), data(30)) & vbCrLf
 
-            For Number = 0 To Start_DI_bit - 1
+            For Number = 0 To DI_Num - 1
                 DI_DO_Data = data(8 + (Number \ 4)) >> ((Number Mod 4) * 2)
                 Dev_State.DI_Type(Number) = DI_DO_Data And &H03
                 DI_DO_Data = data(12 + (Number \ 4)) >> ((Number Mod 4) * 2)
@@ -371,12 +369,12 @@ Public Class Form_C5IO
             parsing_str = parsing_str & (String.Format("DI_Level:{0:X}  DO_Level:{1:X}  Relay_Level:{2:X}", Dev_State.DI_Level, Dev_State.DO_Level, Dev_State.Relay_Level)) & vbCrLf
             DEBUG_Printf(String.Format("DI_Level:{0:X}  DO_Level:{1:X}  Relay_Level:{2:X}", Dev_State.DI_Level, Dev_State.DO_Level, Dev_State.Relay_Level))
 
-            For Number = 0 To Start_DO_bit - 1
+            For Number = 0 To DO_Num - 1
                 Dev_State.DO_State(Number) = (Dev_State.DO_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number)))) & vbCrLf
                 DEBUG_Printf(String.Format("DO_{0} {1,3}", Number + 1, Get_PELRETIA_IO_DO_Status(Dev_State.DO_State(Number))))
             Next
-            For Number = 0 To Start_Relay_bit - 1
+            For Number = 0 To Relay_Num - 1
                 Dev_State.Relay_State(Number) = (Dev_State.Relay_Level >> Number) And &H1
                 parsing_str = parsing_str & (String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number)))) & vbCrLf
                 DEBUG_Printf(String.Format("RELAY_{0} {1,3}", Number + 1, Get_PELRETIA_IO_RELAY_Status(Dev_State.Relay_State(Number))))

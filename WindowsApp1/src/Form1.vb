@@ -379,55 +379,55 @@ Public Class Form1
     ''' than two.
     ''' </summary>
     Public Function Get_Data_Time_Difference(data_list As List(Of Parsing_Data_List)) As Long
-        Dim file_len As Integer
+        Dim list_count As Integer
         Dim data_ms As Long = 0
         Dim date_time_now As New LOG_DATE
         Dim date_time_last As New LOG_DATE
 
-        file_len = data_list.Count
-        Console.WriteLine($"now list num:{file_len:00}")
-        If file_len >= 2 Then
+        list_count = data_list.Count
+        Console.WriteLine($"now list num:{list_count:00}")
+        If list_count >= 2 Then
             '年份
-            date_time_now.year = data_list(file_len - 1).tick.year + 2000
+            date_time_now.year = data_list(list_count - 1).tick.year + 2000
             '秒转化到时分秒
-            If data_list(file_len - 1).tick.month = 0 Then
+            If data_list(list_count - 1).tick.month = 0 Then
                 ' DateTime rejects month 0 and day 0, so a zero is raised to 1 before the DateTime
                 ' is built.
-                date_time_now.month = data_list(file_len - 1).tick.month + 1
+                date_time_now.month = data_list(list_count - 1).tick.month + 1
             Else
-                date_time_now.month = data_list(file_len - 1).tick.month
+                date_time_now.month = data_list(list_count - 1).tick.month
             End If
 
-            If data_list(file_len - 1).tick.day = 0 Then
-                date_time_now.day = data_list(file_len - 1).tick.day + 1
+            If data_list(list_count - 1).tick.day = 0 Then
+                date_time_now.day = data_list(list_count - 1).tick.day + 1
             Else
-                date_time_now.day = data_list(file_len - 1).tick.day
+                date_time_now.day = data_list(list_count - 1).tick.day
             End If
 
-            date_time_now.hour = data_list(file_len - 1).tick.hour
-            date_time_now.minute = data_list(file_len - 1).tick.minute
-            date_time_now.second = data_list(file_len - 1).tick.second
-            date_time_now.milliscond = data_list(file_len - 1).tick.milliscond
+            date_time_now.hour = data_list(list_count - 1).tick.hour
+            date_time_now.minute = data_list(list_count - 1).tick.minute
+            date_time_now.second = data_list(list_count - 1).tick.second
+            date_time_now.milliscond = data_list(list_count - 1).tick.milliscond
 
             '年份
-            date_time_last.year = data_list(file_len - 2).tick.year + 2000
+            date_time_last.year = data_list(list_count - 2).tick.year + 2000
             '秒转化到时分秒
-            If data_list(file_len - 2).tick.month = 0 Then
-                date_time_last.month = data_list(file_len - 2).tick.month + 1
+            If data_list(list_count - 2).tick.month = 0 Then
+                date_time_last.month = data_list(list_count - 2).tick.month + 1
             Else
-                date_time_last.month = data_list(file_len - 2).tick.month
+                date_time_last.month = data_list(list_count - 2).tick.month
             End If
 
-            If data_list(file_len - 2).tick.day = 0 Then
-                date_time_last.day = data_list(file_len - 2).tick.day + 1
+            If data_list(list_count - 2).tick.day = 0 Then
+                date_time_last.day = data_list(list_count - 2).tick.day + 1
             Else
-                date_time_last.day = data_list(file_len - 2).tick.day
+                date_time_last.day = data_list(list_count - 2).tick.day
             End If
 
-            date_time_last.hour = data_list(file_len - 2).tick.hour
-            date_time_last.minute = data_list(file_len - 2).tick.minute
-            date_time_last.second = data_list(file_len - 2).tick.second
-            date_time_last.milliscond = data_list(file_len - 2).tick.milliscond
+            date_time_last.hour = data_list(list_count - 2).tick.hour
+            date_time_last.minute = data_list(list_count - 2).tick.minute
+            date_time_last.second = data_list(list_count - 2).tick.second
+            date_time_last.milliscond = data_list(list_count - 2).tick.milliscond
 
             Console.WriteLine($"时间：{date_time_now.year}-{date_time_now.month}-{date_time_now.day} {date_time_now.hour}:{date_time_now.minute}:{date_time_now.second}.{date_time_now.milliscond}")
             Console.WriteLine($"时间：{date_time_last.year}-{date_time_last.month}-{date_time_last.day} {date_time_last.hour}:{date_time_last.minute}:{date_time_last.second}.{date_time_last.milliscond}")
