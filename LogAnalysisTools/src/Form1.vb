@@ -1331,6 +1331,7 @@ Public Class Form1
             ' in the Catch.
             Dim list_index As Long = (Grid1.ActiveCell.Row) - 1
             Dim msg As String
+            msg = "Grid1_Row Data:" & BitConverter.ToString(Log_Data(list_index).data).Replace("-", " ") & vbCrLf
             PELRETIA_INFO.Debug_Display_Clear(DEBUG_WIN.Content_Info)
             msg = "日志原始数据：" & BitConverter.ToString(Log_Data(list_index).original_data).Replace("-", " ")
             PELRETIA_INFO.Debug_Info_Display_On_Window(DEBUG_WIN.Content_Info, msg, Color.Black)
